@@ -181,8 +181,8 @@ Public Class MHFTS3
 
         Dim timeStr As DateTime = DateTime.Now
         Dim FileName As String = "MHFTS3"
-        Dim TS3SaveArea As String = My.Settings.TS3SaveArea & "\"
-        Dim PNGSaveArea As String = My.Settings.ImageSaveArea & "\"
+        Dim TS3SaveArea As String = My.Settings.TS3SaveArea & System.IO.Path.DirectorySeparatorChar
+        Dim PNGSaveArea As String = My.Settings.ImageSaveArea & System.IO.Path.DirectorySeparatorChar
         FileName += Format(timeStr, "yyyyMMddHHmmss") & ".ts3"
 
         '暗号化

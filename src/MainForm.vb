@@ -514,10 +514,10 @@ Public Enum PlaySoundFlags As Integer
         End If
 
         Dim Filename As String = "MHFTS3"
-        Dim TS3Path As String = My.Settings.TS3SaveArea & "\"
-        Dim ImagePath As String = My.Settings.ImageSaveArea & "\"
+        Dim TS3Path As String = My.Settings.TS3SaveArea & System.IO.Path.DirectorySeparatorChar
+        Dim ImagePath As String = My.Settings.ImageSaveArea & System.IO.Path.DirectorySeparatorChar
         Dim SaveDateTime As DateTime = DateTime.Now
-        Filename &= Format(SaveDateTime, "yyyyMMddhhmmss") & ".ts3"
+        Filename &= Format(SaveDateTime, "yyyyMMddHHmmss") & ".ts3"
 
 
         'テキスト部分をバイナリ化して埋め込む
@@ -590,8 +590,8 @@ Public Enum PlaySoundFlags As Integer
 
         Dim str, str2 As String
         '画像出力先が指定されていない場合起動中のフォルダを指定。サブフォルダは作成する
-        str = System.IO.Directory.GetCurrentDirectory() & "\" & "MHFTS3_Image"
-        str2 = System.IO.Directory.GetCurrentDirectory() & "\" & "MHFTS3_TS3"
+        str = System.IO.Directory.GetCurrentDirectory() & System.IO.Path.DirectorySeparatorChar & "MHFTS3_Image"
+        str2 = System.IO.Directory.GetCurrentDirectory() & System.IO.Path.DirectorySeparatorChar & "MHFTS3_TS3"
 
         ' "Nothing" is the settings value meaning no folder is chosen. The folder is created and
         ' stored only when it does not exist yet. Otherwise the setting stays "Nothing".

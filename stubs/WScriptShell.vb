@@ -15,6 +15,8 @@ Public Class WshShortcut
     Public Property TargetPath As String
 
     Public Sub Save()
-        IO.File.WriteAllText(FullName, "TargetPath=" & TargetPath & vbCrLf & "Description=" & Description & vbCrLf)
+        Dim Path As String = FullName.Replace("\"c, IO.Path.DirectorySeparatorChar)
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(Path))
+        IO.File.WriteAllText(Path, "TargetPath=" & TargetPath & vbCrLf & "Description=" & Description & vbCrLf)
     End Sub
 End Class

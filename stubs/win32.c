@@ -204,6 +204,8 @@ int GetClientRect(void *hwnd, int *rect)
 extern int GdipCreateBitmapFromScan0(int width, int height, int stride, int format, unsigned char *scan0, void **bitmap);
 extern int GdipDrawImageI(void *graphics, void *image, int x, int y);
 extern int GdipDisposeImage(void *image);
+extern int GdipGetDC(void *graphics, void **hdc);
+extern int GdipReleaseDC(void *graphics, void *hdc);
 #define PixelFormat32bppRGB 0x00022009
 
 int BitBlt(void *hDestDC, int x, int y, int width, int height, void *hSrcDC, int xSrc, int ySrc, int rop)
@@ -226,9 +228,12 @@ int BitBlt(void *hDestDC, int x, int y, int width, int height, void *hSrcDC, int
         }
     XDestroyImage(image);
 
-    void *bitmap = NULL;
+    /* The Graphics is busy while its "DC" is out: hand it back, draw, and take it out again. */
+    void *bitmap = NULL, *dc = NULL;
+    GdipReleaseDC(hDestDC, hDestDC);
     int done = GdipCreateBitmapFromScan0(width, height, width * 4, PixelFormat32bppRGB, (unsigned char *)pixels, &bitmap) == 0
         && GdipDrawImageI(hDestDC, bitmap, x, y) == 0;
+    GdipGetDC(hDestDC, &dc);
     if (bitmap) GdipDisposeImage(bitmap);
     free(pixels);
     return done;

@@ -39,7 +39,7 @@ Namespace TimeAdjust
                 Dim udpClient As New System.Net.Sockets.UdpClient
 
                 ' 接続先として時刻サーバーを指定します.
-                Dim hostEntry As System.Net.IPHostEntry = System.Net.Dns.GetHostEntry("time.windows.com")
+                Dim hostEntry As System.Net.IPHostEntry = System.Net.Dns.GetHostEntry(My.Settings.TimeServer)
 
                 ' Only the first resolved address is used. Port 123 is the NTP port.
                 Dim ipEndPoint As New System.Net.IPEndPoint(hostEntry.AddressList(0), 123)
