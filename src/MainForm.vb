@@ -633,7 +633,7 @@ Public Enum PlaySoundFlags As Integer
     End Sub
 
     Private Sub CM_Support_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CM_Support.Click
-        Process.Start("http://galvarel.example/mhfts3.html")
+        OpenWithSystem("http://galvarel.example/mhfts3.html")
 
     End Sub
 
@@ -661,7 +661,7 @@ Public Enum PlaySoundFlags As Integer
         ' "Nothing" is the string the settings hold for an empty history slot.
         If FullPath <> "Nothing" Then
             ' Opens the path with its associated program.
-            Process.Start(FullPath)
+            OpenWithSystem(FullPath)
         End If
     End Sub
 

@@ -26,6 +26,18 @@ Module Program
     End Sub
 
     ''' <summary>
+    ''' Opens the address or file with the system's handler. Mono's shell execute never falls back
+    ''' to xdg-open, so on Unix xdg-open is started directly.
+    ''' </summary>
+    Public Sub OpenWithSystem(ByVal Target As String)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            Process.Start("xdg-open", """" & Target & """")
+        Else
+            Process.Start(Target)
+        End If
+    End Sub
+
+    ''' <summary>
     ''' Writes the header text over the top of the shot. The result keeps the shot's size.
     ''' </summary>
     Public Function ImageAddHeadder(ByVal Picture As Bitmap, ByVal HeaderText As String) As Bitmap

@@ -285,7 +285,7 @@ Public Class Setup
 
     Private Sub LinkLabel_URL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LinkLabel_URL.Click
         LinkLabel_URL.LinkVisited = True
-        System.Diagnostics.Process.Start(TB_URL.Text)
+        Program.OpenWithSystem(TB_URL.Text)
     End Sub
 
     'FTP機能を実行するか

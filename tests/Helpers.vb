@@ -95,3 +95,66 @@ Module Helpers
         End Using
     End Function
 End Module
+
+''' <summary>
+''' MainForm started as the program shows it, its hotkeys pressed as a user does, and the dialogs
+''' that it opens answered.
+''' </summary>
+Module TrayHelpers
+    ''' <summary>
+    ''' Shows MainForm and waits until the splash has hidden it again.
+    ''' </summary>
+    Public Function StartMainForm() As MainForm
+        Dim Tray As New MainForm
+        Tray.Show()
+        WaitFor(Function() Not Tray.Visible)
+        Return Tray
+    End Function
+
+    ''' <summary>
+    ''' Releases the hotkeys and the pad, leaves capture mode and disposes the form.
+    ''' </summary>
+    Public Sub StopMainForm(ByVal Tray As MainForm)
+        Dim Flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static Or Reflection.BindingFlags.Instance
+        For Id As Integer = &H401 To &H404
+            GetType(MainForm).GetMethod("UnregisterHotKey", Flags).Invoke(Nothing, {Tray.Handle.ToInt32(), Id})
+        Next
+        CType(Field(Tray, "JoystickDevice"), Global.MHFTS3.JoyStick).StopJoyStickCapture()
+        GetType(MainForm).GetMethod("Hotkey_Q", Flags).Invoke(Tray, Nothing)
+        Tray.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' Presses Ctrl+Shift+Key on the X display.
+    ''' </summary>
+    Public Sub Press(ByVal Key As String)
+        Process.Start(New ProcessStartInfo("xdotool", "key ctrl+shift+" & Key) With {.UseShellExecute = False}).WaitForExit()
+    End Sub
+
+    ''' <summary>
+    ''' Once a dialog of type T opens, runs Answer on it.
+    ''' </summary>
+    Public Sub WhenOpen(Of T As Form)(ByVal Answer As Action(Of T))
+        Dim Poll As New Timer With {.Interval = 100}
+        AddHandler Poll.Tick, Sub()
+                                  Dim Dialog As T = Application.OpenForms.OfType(Of T).FirstOrDefault()
+                                  If Dialog IsNot Nothing AndAlso Dialog.Visible Then
+                                      Poll.Dispose()
+                                      Answer(Dialog)
+                                  End If
+                              End Sub
+        Poll.Start()
+    End Sub
+
+    ''' <summary>
+    ''' Puts first on PATH an xdg-open that records what it is given; returns the record's path.
+    ''' </summary>
+    Public Function RecordOpened() As String
+        Dim Folder As String = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "mhfts3-open-" & Guid.NewGuid().ToString("N"))).FullName
+        Dim Record As String = IO.Path.Combine(Folder, "opened.txt")
+        IO.File.WriteAllText(IO.Path.Combine(Folder, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" >> " & Record & vbLf)
+        Process.Start(New ProcessStartInfo("chmod", "+x " & IO.Path.Combine(Folder, "xdg-open")) With {.UseShellExecute = False}).WaitForExit()
+        Environment.SetEnvironmentVariable("PATH", Folder & ":" & Environment.GetEnvironmentVariable("PATH"))
+        Return Record
+    End Function
+End Module
