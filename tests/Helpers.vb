@@ -41,7 +41,9 @@ Module Helpers
     ''' </summary>
     Public Function FreshSettings() As String
         Dim Folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "mhfts3-test-" & Guid.NewGuid().ToString("N"))
-        Settings.Reset()
+        For Each Setting As Configuration.SettingsProperty In Settings.Properties
+            If Setting.Attributes.ContainsKey(GetType(Configuration.UserScopedSettingAttribute)) Then Settings(Setting.Name) = Convert.ChangeType(Setting.DefaultValue, Setting.PropertyType)
+        Next
         Settings("TimeServer") = "127.0.0.1"
         Settings.InitializedFlag = True
         Settings.ImageSaveArea = IO.Directory.CreateDirectory(IO.Path.Combine(Folder, "Image")).FullName

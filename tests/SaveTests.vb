@@ -1,4 +1,13 @@
 Public Class SaveTests
+    ' A colour without the low bits, where the hidden text lives.
+    Private Shared Function Colour(ByVal Value As Color) As Integer
+        Return Value.ToArgb() And &HFEFEFEFE
+    End Function
+
+    Private Shared Function Colour(ByVal Picture As Bitmap, ByVal X As Integer, ByVal Y As Integer) As Integer
+        Return Colour(Picture.GetPixel(X, Y))
+    End Function
+
     <Fact>
     Public Sub SaveWritesTheStackedPictureWithHeaderAndTimes()
         Dim Folder As String = FreshSettings()
@@ -12,13 +21,13 @@ Public Class SaveTests
         Using Picture As New Bitmap(TS3)
             Assert.Equal(New Size(200, 200), Picture.Size)
             ' The header darkens the top of the first shot only.
-            Assert.NotEqual(Color.Green.ToArgb(), Picture.GetPixel(2, 2).ToArgb())
-            Assert.Equal(Color.Blue.ToArgb(), Picture.GetPixel(2, 103).ToArgb())
+            Assert.NotEqual(Colour(Color.Green), Colour(Picture, 2, 2))
+            Assert.Equal(Colour(Color.Blue), Colour(Picture, 2, 103))
             ' Each shot has its time at the bottom right; the first one's time of taking is wider.
-            Assert.NotEqual(Color.Green.ToArgb(), Picture.GetPixel(198, 98).ToArgb())
-            Assert.NotEqual(Color.Blue.ToArgb(), Picture.GetPixel(198, 198).ToArgb())
-            Assert.NotEqual(Color.Green.ToArgb(), Picture.GetPixel(90, 98).ToArgb())
-            Assert.Equal(Color.Blue.ToArgb(), Picture.GetPixel(90, 198).ToArgb())
+            Assert.NotEqual(Colour(Color.Green), Colour(Picture, 198, 98))
+            Assert.NotEqual(Colour(Color.Blue), Colour(Picture, 198, 198))
+            Assert.NotEqual(Colour(Color.Green), Colour(Picture, 90, 98))
+            Assert.Equal(Colour(Color.Blue), Colour(Picture, 90, 198))
         End Using
     End Sub
 
