@@ -350,6 +350,7 @@ Public Enum PlaySoundFlags As Integer
         ' The form serves as the version splash for 3 seconds.
         Me.Visible = True
         Me.Refresh()
+        Application.DoEvents()
 
         ' Sleep blocks the UI thread for 3 s, so Refresh is needed first to paint the window. Menu
         ' and hotkeys do not respond meanwhile.
@@ -622,6 +623,7 @@ Public Enum PlaySoundFlags As Integer
     Private Sub MainForm_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Shown
 
         Refresh()
+        Application.DoEvents()
         ' The form is shown for 3 seconds at startup, then the program lives only in the tray.
         System.Threading.Thread.Sleep(3000)
         Me.Visible = False
