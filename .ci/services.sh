@@ -17,7 +17,7 @@ if [ -z "${DISPLAY:-}" ]; then
         trayer --edge top --align right --widthtype pixel --width 100 --heighttype pixel --height 24 >"$MHFTS3_RUN/trayer.log" 2>&1 &
     fi
 fi
-if ! pgrep -x chronyd >/dev/null; then
+if ! pgrep -f "chronyd -x -d -f $MHFTS3_RUN/chrony.conf" >/dev/null; then
     cat >"$MHFTS3_RUN/chrony.conf" <<CONF
 local stratum 10
 allow 127.0.0.1
