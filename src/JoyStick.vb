@@ -125,6 +125,8 @@ Class JoyStick
         ' 最初に見つかった有効なジョイスティックを使用する。 
         Dim id As Long
         ' The first device that answers 0 becomes JoyID.
+        ji.dwSize = Len(ji)
+        ji.dwFlags = JOY_RETURNBUTTONS
         For id = 0 To ndevs - 1
             If (joyGetPosEx(id, ji) = 0) Then
                 ' 見つかった
@@ -133,7 +135,8 @@ Class JoyStick
             End If
         Next
 
-        If JoyID = -1 Then
+        ' Without Exit For, id has run past the last device: none answered.
+        If id = ndevs Then
             Return False
         End If
 

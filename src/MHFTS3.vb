@@ -73,14 +73,15 @@ Public Class MHFTS3
 
     '確認されていない情報のセル色変更
     Private Sub DataGridView1_CellPainting(sender As Object, e As DataGridViewCellPaintingEventArgs) Handles DataGridView1.CellPainting
-        If DataGridView1.CurrentRow.Cells("CK_Enable").Value = True Then
-            DataGridView1.CurrentRow.ReadOnly = True
-            DataGridView1.CurrentRow.DefaultCellStyle.BackColor = Color.Gray
+        If e.RowIndex >= 0 AndAlso DataGridView1.Rows(e.RowIndex).Cells("CK_Enable").Value = True Then
+            DataGridView1.Rows(e.RowIndex).ReadOnly = True
+            DataGridView1.Rows(e.RowIndex).DefaultCellStyle.BackColor = Color.Gray
         End If
     End Sub
 
     'グリッドのカレントが変わると画像更新
     Private Sub DataGridView1_SelectionChanged(sender As Object, e As EventArgs) Handles DataGridView1.SelectionChanged
+        If DataGridView1.CurrentRow Is Nothing Then Return
         PictureBox1.Image = DataGridView1.CurrentRow.Cells("Image").Value
         PictureBox1.SizeMode = PictureBoxSizeMode.Zoom
     End Sub
@@ -111,13 +112,18 @@ Public Class MHFTS3
         For Each dr As DataRow In sourceTable.Rows
             If dr("CK_Save") = True Then
                 ' Width is taken from the last checked row, so all kept images are expected to
-                ' share one width. With no row checked, width stays 0 and the Bitmap constructor
-                ' throws.
+                ' share one width. Each image is followed by its 1-pixel gap, the last one's not
+                ' kept.
                 totalSize.Width = CType(dr("Image"), Image).Width
-                totalSize.Height += CType(dr("Image"), Image).Height
+                totalSize.Height += CType(dr("Image"), Image).Height + 1
             End If
         Next
-        SaveBitmap = New Bitmap(totalSize.Width, totalSize.Height)
+        ' With no row checked there is nothing to save, and the dialog stays open.
+        If totalSize.Width = 0 Then
+            _EncryptData = Nothing
+            Return
+        End If
+        SaveBitmap = New Bitmap(totalSize.Width, totalSize.Height - 1)
         g = Graphics.FromImage(SaveBitmap)
         totalHeight = 0
 
@@ -210,9 +216,17 @@ Public Class MHFTS3
             System.IO.File.Copy(TS3SaveArea & FileName, PNGSaveArea & System.IO.Path.GetFileNameWithoutExtension(FileName) & ".png")
         End If
         If My.Settings.IsFTP And CB_FTPUpload.Checked Then
-            ' This uploads the PNG copy, which is written only when TS3-only is off.
-            Program.FTPUpload(PNGSaveArea & System.IO.Path.GetFileNameWithoutExtension(FileName) & ".png")
+            ' This uploads the PNG copy, or the .ts3 file when TS3-only leaves no copy.
+            If RB_TS3Only.Checked() Then
+                Program.FTPUpload(TS3SaveArea & FileName)
+            Else
+                Program.FTPUpload(PNGSaveArea & System.IO.Path.GetFileNameWithoutExtension(FileName) & ".png")
+            End If
         End If
+        g.Dispose()
+        g2.Dispose()
+        SaveBitmap.Dispose()
+        ResizeBitmap.Dispose()
 
         Me.Close()
     End Sub

@@ -277,9 +277,9 @@ Public Enum PlaySoundFlags As Integer
     ''' </summary>
     Private Sub Hotkey_E()
         If IsCreateStopwatchWindow = True Then
-            ' SND_ALIAS looks the name up as a sound alias. SND_NODEFAULT keeps it silent if none
-            ' is found.
-            PlaySound("start.wav", IntPtr.Zero, PlaySoundFlags.SND_ALIAS Or PlaySoundFlags.SND_NODEFAULT)
+            ' SND_FILENAME plays the file of that name. SND_NODEFAULT keeps it silent if none is
+            ' found.
+            PlaySound("start.wav", IntPtr.Zero, PlaySoundFlags.SND_FILENAME Or PlaySoundFlags.SND_NODEFAULT)
             Form_StopWatch.Dispose()
             IsCreateStopwatchWindow = False
             If My.Settings.AutoSave = True Then
@@ -451,17 +451,17 @@ Public Enum PlaySoundFlags As Integer
         '直方体の高さ
         Dim Height As Integer = 0
         ' Width takes the width of the last checked shot, so all shots are assumed to share one
-        ' width. Height is the sum of the checked shots' heights.
+        ' width. Height is the sum of the checked shots' heights and the 1-pixel gaps between them.
         For Each Data As DataRow In DT.Rows
             If Data("CK_Save") = True Then
                 Width = CType(Data.Item("Image"), Image).Width
-                Height += CType(Data.Item("Image"), Image).Height '画像の数だけ+の合計の高さにする
+                Height += CType(Data.Item("Image"), Image).Height + 1 '画像の数だけ+の合計の高さにする
             End If
         Next
 
-        ' If no row has CK_Save checked, Width and Height stay 0 and this Bitmap constructor
-        ' throws.
-        Dim bmp As New System.Drawing.Bitmap(Width, Height)
+        ' If no row has CK_Save checked, Width stays 0 and this Bitmap constructor throws. The
+        ' last shot's gap is not kept.
+        Dim bmp As New System.Drawing.Bitmap(Width, Height - 1)
         Dim g As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(bmp)
         Dim Offset As Integer = 0
 
@@ -541,9 +541,17 @@ Public Enum PlaySoundFlags As Integer
         End If
         'FTPアップロード
         If My.Settings.IsFTP = True And My.Settings.FTPAutoUpload = True Then
-            ' This uploads the .png copy, which is only made when OutputTS3Only is False.
-            FTPUpload(ImagePath & System.IO.Path.GetFileNameWithoutExtension(Filename) & ".png")
+            ' This uploads the .png copy, or the .ts3 file when OutputTS3Only leaves no copy.
+            If My.Settings.OutputTS3Only = True Then
+                FTPUpload(TS3Path & Filename)
+            Else
+                FTPUpload(ImagePath & System.IO.Path.GetFileNameWithoutExtension(Filename) & ".png")
+            End If
         End If
+        g.Dispose()
+        result.Dispose()
+        bmp.Dispose()
+        resultImg.Dispose()
 
     End Sub
 #End Region
@@ -594,15 +602,15 @@ Public Enum PlaySoundFlags As Integer
         str = System.IO.Directory.GetCurrentDirectory() & System.IO.Path.DirectorySeparatorChar & "MHFTS3_Image"
         str2 = System.IO.Directory.GetCurrentDirectory() & System.IO.Path.DirectorySeparatorChar & "MHFTS3_TS3"
 
-        ' "Nothing" is the settings value meaning no folder is chosen. The folder is created and
-        ' stored only when it does not exist yet. Otherwise the setting stays "Nothing".
-        If My.Settings.ImageSaveArea = "Nothing" And System.IO.Directory.Exists(str) = False Then
+        ' "Nothing" is the settings value meaning no folder is chosen. The folder is then stored,
+        ' and created when it does not exist yet.
+        If My.Settings.ImageSaveArea = "Nothing" Then
             System.IO.Directory.CreateDirectory(str)
             My.Settings.ImageSaveArea = str
             My.Settings.Save()
         End If
 
-        If My.Settings.TS3SaveArea = "Nothing" And System.IO.Directory.Exists(str2) = False Then
+        If My.Settings.TS3SaveArea = "Nothing" Then
             System.IO.Directory.CreateDirectory(str2)
             My.Settings.TS3SaveArea = str2
             My.Settings.Save()

@@ -92,8 +92,7 @@ Public Class Setup
         My.Settings.StartupShortcut = CK_StartupShortcut.Checked
         My.Settings.AddExtension = CK_AddExtension.Checked
 
-        ' Folder paths are stored as typed. If a folder box is empty, Directory.CreateDirectory
-        ' below throws, and by then the settings are already saved.
+        ' Folder paths are stored as typed. An empty folder box makes no folder below.
         My.Settings.ImageSaveArea = TB_PictureBox.Text
         My.Settings.ImageSaveAreaShortcut = CK_ImageSaveAreaShortcut.Checked
         My.Settings.TS3SaveArea = TB_TS3Box.Text
@@ -135,10 +134,10 @@ Public Class Setup
         Dim image As String = My.Settings.ImageSaveArea
         Dim ts3 As String = My.Settings.TS3SaveArea
         ' The folders are created before the folder shortcuts that point at them.
-        If System.IO.Directory.Exists(image) = False Then
+        If image <> "" And System.IO.Directory.Exists(image) = False Then
             System.IO.Directory.CreateDirectory(image)
         End If
-        If System.IO.Directory.Exists(ts3) = False Then
+        If ts3 <> "" And System.IO.Directory.Exists(ts3) = False Then
             System.IO.Directory.CreateDirectory(ts3)
         End If
         Call CreateDeskTopShortcut()      'デスクトップショートカット作成
@@ -173,9 +172,7 @@ Public Class Setup
             Dim sh = CreateObject("WScript.Shell")
             Dim shellLink = sh.CreateShortcut(ShortCutPath)
             shellLink.Description = "MHFTS3"
-            ' The target is built from the working directory, so it is correct only when that
-            ' directory holds MHFTS3.exe. AddExtension uses Application.ExecutablePath instead.
-            shellLink.TargetPath = IO.Directory.GetCurrentDirectory & "\MHFTS3.exe"
+            shellLink.TargetPath = Application.ExecutablePath
             shellLink.Save()
         Else
             ' File.Delete does not throw when the shortcut is already absent.
@@ -191,7 +188,7 @@ Public Class Setup
             Dim sh = CreateObject("WScript.Shell")
             Dim shellLink = sh.CreateShortcut(ShortCutPath)
             shellLink.Description = "MHFTS3"
-            shellLink.TargetPath = IO.Directory.GetCurrentDirectory & "\MHFTS3.exe"
+            shellLink.TargetPath = Application.ExecutablePath
             shellLink.Save()
         Else
             System.IO.File.Delete(ShortCutPath)
@@ -233,7 +230,7 @@ Public Class Setup
             Dim extension As String = ".ts3"
 
             'レジストリに登録するコマンドライン
-            Dim commandLine As String = """" & Application.ExecutablePath & """ %1"
+            Dim commandLine As String = """" & Application.ExecutablePath & """ ""%1"""
 
             '関連付けに使用するキーの名前 ProductNameは例えばMHFTS3_~
             Dim progKey As String = Application.ProductName
@@ -249,7 +246,7 @@ Public Class Setup
             '拡張子をプログラムに関連付ける
             Dim extKey As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.ClassesRoot.CreateSubKey(extension)
             ' The .ts3 key's default value names progKey. Under progKey, shell\open\command holds
-            ' the command line, for example "C:\app\MHFTS3.exe" %1.
+            ' the command line, for example "C:\app\MHFTS3.exe" "%1".
             extKey.SetValue("", progKey)
             extKey.Close()
 
@@ -278,8 +275,10 @@ Public Class Setup
     End Sub
 
     Private Sub TB_URL_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TB_URL.TextChanged
-        If TB_URL.Text <> "Nothing" Then
+        If TB_URL.Text <> "Nothing" And TB_URL.Text <> "" Then
             LinkLabel_URL.Enabled = True
+        Else
+            LinkLabel_URL.Enabled = False
         End If
     End Sub
 

@@ -54,12 +54,12 @@ Public Class StopWatchWindow
         If SW.IsRunning And IsCount Then
             Dim elapsed As TimeSpan = SW.Elapsed
             If My.Settings.CountUp Then
-                Label1.Text = Format(elapsed.Minutes, "00") + ":" + Format(elapsed.Seconds, "00") + Format(Math.Round(elapsed.Milliseconds / 1000, 2), ".00")
+                Label1.Text = Format(elapsed.Minutes, "00") + ":" + Format(elapsed.Seconds, "00") + Format(Math.Floor(elapsed.Milliseconds / 10) / 100, ".00")
             Else
                 Dim targ As Double = Math.Abs((My.Settings.TargetTime - elapsed.TotalSeconds))
                 Dim bmin As String = Format(Math.Floor(targ / 60), "00")
                 Dim bsec As String = Format(Math.Floor(targ Mod 60), "00")
-                Dim bmsec As String = Format(Math.Round(targ - Math.Floor(targ), 2), ".00")
+                Dim bmsec As String = Format((Math.Floor(targ * 100) Mod 100) / 100, ".00")
                 ' The sign flips to "+" once the elapsed time passes the target.
                 If elapsed.TotalSeconds > My.Settings.TargetTime Then
                     Label1.Text = "+" + bmin + ":" + bsec + bmsec

@@ -10,7 +10,8 @@
  *   Graphics.GetHdc hands out.
  * - SetWindowPos, PlaySound: succeed and do nothing.
  * - joyGetNumDevs/joyGetPosEx: one game pad whose pressed buttons are a bit mask read from the
- *   file that MHFTS3_JOYSTICK names; without that variable there is no pad.
+ *   file that MHFTS3_JOYSTICK names; without that variable there is no pad, and while the file
+ *   is missing the pad is unplugged. A JOYINFOEX whose dwSize is wrong is refused.
  */
 #include <X11/Xlib.h>
 #include <X11/Xutil.h>
@@ -239,8 +240,10 @@ int BitBlt(void *hDestDC, int x, int y, int width, int height, void *hSrcDC, int
     return done;
 }
 
-/* JOYINFOEX, as JoyStick.vb lays it out: thirteen 32-bit fields, dwButtons the ninth. */
-typedef struct { int32_t fields[8]; int32_t dwButtons; int32_t rest[4]; } JOYINFOEX;
+/* JOYINFOEX, as JoyStick.vb lays it out: thirteen 32-bit fields, dwSize the first, dwButtons
+ * the ninth. */
+typedef struct { int32_t dwSize; int32_t fields[7]; int32_t dwButtons; int32_t rest[4]; } JOYINFOEX;
+#define JOYERR_PARMS 165
 #define JOYERR_UNPLUGGED 167
 
 int joyGetNumDevs(void)
@@ -252,12 +255,12 @@ int joyGetPosEx(unsigned int id, JOYINFOEX *info)
 {
     const char *path = getenv("MHFTS3_JOYSTICK");
     if (!path || id != 0) return JOYERR_UNPLUGGED;
+    if (info->dwSize != sizeof(JOYINFOEX)) return JOYERR_PARMS;
     long mask = 0;
     FILE *f = fopen(path, "r");
-    if (f) {
-        if (fscanf(f, "%li", &mask) != 1) mask = 0;
-        fclose(f);
-    }
+    if (!f) return JOYERR_UNPLUGGED;
+    if (fscanf(f, "%li", &mask) != 1) mask = 0;
+    fclose(f);
     info->dwButtons = (int32_t)mask;
     return 0;
 }

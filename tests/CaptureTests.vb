@@ -10,6 +10,8 @@ Public Class CaptureTests
         Settings.TS3SaveArea = "Nothing"
         Settings.InitializedFlag = False
         Environment.CurrentDirectory = Folder
+        ' The image folder is there from an earlier start; the TS3 folder is not.
+        IO.Directory.CreateDirectory(IO.Path.Combine(Folder, "MHFTS3_Image"))
         Dim SetupShown As Boolean = False
         WhenOpen(Of Setup)(Sub(Dialog)
                                SetupShown = True
@@ -57,11 +59,17 @@ Public Class CaptureTests
         End Try
     End Sub
 
-    <Fact>
-    Public Sub EndWithAutoSaveWritesTheStackedShotsUnderTheTimeOfSaving()
-        FreshSettings()
+    <Theory>
+    <InlineData(False, ".png")>
+    <InlineData(True, ".ts3")>
+    Public Sub EndWithAutoSaveWritesTheStackedShotsUnderTheTimeOfSavingAndUploadsThem(ByVal TS3Only As Boolean, ByVal Extension As String)
+        Dim Folder As String = FreshSettings()
         Settings.AutoSave = True
         Settings.PictureSize = 9999
+        Settings.OutputTS3Only = TS3Only
+        Settings.FTPAutoUpload = True
+        Dim Served As String = IO.Directory.CreateDirectory(IO.Path.Combine(Folder, "ftp")).FullName
+        Dim Server As Process = ServeFTP(Served)
         Dim Tray As MainForm = StartMainForm()
         Try
             Press("s")
@@ -74,12 +82,14 @@ Public Class CaptureTests
             Dim Name As String = IO.Path.GetFileNameWithoutExtension(TS3)
             Assert.Matches("^MHFTS3\d{14}$", Name)
             Assert.InRange(DateTime.ParseExact(Name.Substring(6), "yyyyMMddHHmmss", Nothing), Before, DateTime.Now)
-            Assert.True(IO.File.Exists(IO.Path.Combine(Settings.ImageSaveArea, Name & ".png")))
+            Assert.NotEqual(TS3Only, IO.File.Exists(IO.Path.Combine(Settings.ImageSaveArea, Name & ".png")))
+            Assert.Equal(IO.File.ReadAllBytes(TS3), IO.File.ReadAllBytes(IO.Path.Combine(Served, Name & Extension)))
             Dim Taken As Image() = Shots(Tray).Rows.Cast(Of DataRow).Select(Function(Row) CType(Row("Image"), Image)).ToArray()
             Using Picture As New Bitmap(TS3)
-                Assert.Equal(New Size(Taken(1).Width, Taken(0).Height + Taken(1).Height), Picture.Size)
+                Assert.Equal(New Size(Taken(1).Width, Taken(0).Height + 1 + Taken(1).Height), Picture.Size)
             End Using
         Finally
+            Server.Kill()
             StopMainForm(Tray)
         End Try
     End Sub
@@ -89,6 +99,9 @@ Public Class CaptureTests
         FreshSettings()
         Dim Buttons As String = IO.Path.GetTempFileName()
         IO.File.WriteAllText(Buttons, "0")
+        ' A pad that does not answer is not found.
+        Environment.SetEnvironmentVariable("MHFTS3_JOYSTICK", Buttons & ".unplugged")
+        Assert.False(New Global.MHFTS3.JoyStick().IsJoyStick())
         Environment.SetEnvironmentVariable("MHFTS3_JOYSTICK", Buttons)
         Dim Tray As MainForm = StartMainForm()
         Try

@@ -68,22 +68,37 @@ Module Helpers
     End Function
 
     ''' <summary>
-    ''' Opens the edit window on two shots, "00:00" with the header and "00:07", and saves them as a
-    ''' user does with 保存. Returns the window, closed.
+    ''' Opens the edit window on two shots, "00:00" with the header and "00:07", both marked for
+    ''' saving or neither, and saves them as a user does with 保存. Returns the window.
     ''' </summary>
-    Public Function SaveTwoShots() As Global.MHFTS3.MHFTS3
+    Public Function SaveTwoShots(Optional ByVal Marked As Boolean = True) As Global.MHFTS3.MHFTS3
         Dim Table As New DataTable
         Table.Columns.Add("CK_Save", GetType(Boolean))
         Table.Columns.Add("Time", GetType(String))
         Table.Columns.Add("Image", GetType(Image))
         Table.Columns.Add("CK_Enable", GetType(Boolean))
-        Table.Rows.Add(True, "00:00", Shot(Color.Green), True)
-        Table.Rows.Add(True, "00:07", Shot(Color.Blue), False)
+        Table.Rows.Add(Marked, "00:00", Shot(Color.Green), True)
+        Table.Rows.Add(Marked, "00:07", Shot(Color.Blue), False)
         Dim Editor As New Global.MHFTS3.MHFTS3 With {.DT = Table}
         Editor.Show()
         Pump(300)
         Editor.BT_Save.PerformClick()
         Return Editor
+    End Function
+
+    ''' <summary>
+    ''' Starts an FTP server on 127.0.0.1:2122 that stores into Served, and points the settings at
+    ''' it with the URL root http://shots.example/mhf/.
+    ''' </summary>
+    Public Function ServeFTP(ByVal Served As String) As Process
+        Dim Server As Process = Process.Start("/usr/bin/python3", "-m pyftpdlib -i 127.0.0.1 -p 2122 -w -d " & Served & " -u tester -P secret")
+        Threading.Thread.Sleep(1500)
+        Settings.IsFTP = True
+        Settings.FTPHostName = "127.0.0.1:2122"
+        Settings.FTPUserName = "tester"
+        Settings.FTPPassword = "secret"
+        Settings.FTPRootPath = "http://shots.example/mhf/"
+        Return Server
     End Function
 
     ''' <summary>
@@ -134,12 +149,12 @@ Module TrayHelpers
     End Sub
 
     ''' <summary>
-    ''' Once a dialog of type T opens, runs Answer on it.
+    ''' Once a dialog of type T opens, runs Answer on it (the newest, where several are open).
     ''' </summary>
     Public Sub WhenOpen(Of T As Form)(ByVal Answer As Action(Of T))
         Dim Poll As New Timer With {.Interval = 100}
         AddHandler Poll.Tick, Sub()
-                                  Dim Dialog As T = Application.OpenForms.OfType(Of T).FirstOrDefault()
+                                  Dim Dialog As T = Application.OpenForms.OfType(Of T).LastOrDefault()
                                   If Dialog IsNot Nothing AndAlso Dialog.Visible Then
                                       Poll.Dispose()
                                       Answer(Dialog)

@@ -11,23 +11,32 @@ Public Class SaveTests
     <Fact>
     Public Sub SaveWritesTheStackedPictureWithHeaderAndTimes()
         Dim Folder As String = FreshSettings()
-        Dim Editor = SaveTwoShots()
+        ' With no shot marked, 保存 writes nothing and the window stays open for marking them.
+        Dim Editor = SaveTwoShots(False)
+        Assert.True(Editor.Visible)
+        Assert.Empty(IO.Directory.GetFiles(Settings.TS3SaveArea))
+        For Each Row As DataRow In Editor.DT.Rows
+            Row("CK_Save") = True
+        Next
+        Editor.BT_Save.PerformClick()
         Dim TakenAt As DateTime = DateTime.Parse(Editor.TB_GetDate.Text)
         Assert.InRange(TakenAt, DateTime.Now.AddMinutes(-1), DateTime.Now.AddMinutes(1))
 
         Dim TS3 As String = IO.Directory.GetFiles(Settings.TS3SaveArea).Single()
         Dim Name As String = IO.Path.GetFileNameWithoutExtension(TS3)
         Assert.True(IO.File.Exists(IO.Path.Combine(Settings.ImageSaveArea, Name & ".png")))
+        Assert.Equal(2, ViewerText(TS3).Split({"取得日時："}, StringSplitOptions.None).Length)
         Using Picture As New Bitmap(TS3)
-            Assert.Equal(New Size(200, 200), Picture.Size)
+            ' The two shots with a one-pixel gap between them.
+            Assert.Equal(New Size(200, 201), Picture.Size)
             ' The header darkens the top of the first shot only.
             Assert.NotEqual(Colour(Color.Green), Colour(Picture, 2, 2))
-            Assert.Equal(Colour(Color.Blue), Colour(Picture, 2, 103))
+            Assert.Equal(Colour(Color.Blue), Colour(Picture, 2, 104))
             ' Each shot has its time at the bottom right; the first one's time of taking is wider.
             Assert.NotEqual(Colour(Color.Green), Colour(Picture, 198, 98))
-            Assert.NotEqual(Colour(Color.Blue), Colour(Picture, 198, 198))
+            Assert.NotEqual(Colour(Color.Blue), Colour(Picture, 198, 199))
             Assert.NotEqual(Colour(Color.Green), Colour(Picture, 90, 98))
-            Assert.Equal(Colour(Color.Blue), Colour(Picture, 90, 198))
+            Assert.Equal(Colour(Color.Blue), Colour(Picture, 90, 199))
         End Using
     End Sub
 
@@ -37,22 +46,19 @@ Public Class SaveTests
         Settings.PictureSize = 192
         SaveTwoShots()
         Using Picture As New Bitmap(IO.Directory.GetFiles(Settings.TS3SaveArea).Single())
-            Assert.Equal(New Size(192, 192), Picture.Size)
+            Assert.Equal(New Size(192, 193), Picture.Size)
         End Using
     End Sub
 
-    <Fact>
-    Public Sub SaveWithFTPUploadsThePictureAndPutsItsAddressFirstInTheHistory()
+    <Theory>
+    <InlineData(False, ".png")>
+    <InlineData(True, ".ts3")>
+    Public Sub SaveWithFTPUploadsThePictureAndPutsItsAddressFirstInTheHistory(ByVal TS3Only As Boolean, ByVal Extension As String)
         Dim Folder As String = FreshSettings()
+        Settings.OutputTS3Only = TS3Only
         Dim Served As String = IO.Directory.CreateDirectory(IO.Path.Combine(Folder, "ftp")).FullName
-        Using Server As Process = Process.Start("/usr/bin/python3", "-m pyftpdlib -i 127.0.0.1 -p 2122 -w -d " & Served & " -u tester -P secret")
+        Using Server As Process = ServeFTP(Served)
             Try
-                Threading.Thread.Sleep(1500)
-                Settings.IsFTP = True
-                Settings.FTPHostName = "127.0.0.1:2122"
-                Settings.FTPUserName = "tester"
-                Settings.FTPPassword = "secret"
-                Settings.FTPRootPath = "http://shots.example/mhf/"
                 For i As Integer = 0 To 9
                     UploadHistoryList(i) = "old" & i
                 Next
@@ -61,8 +67,9 @@ Public Class SaveTests
                 Server.Kill()
             End Try
         End Using
-        Dim Name As String = IO.Path.GetFileNameWithoutExtension(IO.Directory.GetFiles(Settings.TS3SaveArea).Single()) & ".png"
-        Assert.Equal(IO.File.ReadAllBytes(IO.Path.Combine(Settings.ImageSaveArea, Name)), IO.File.ReadAllBytes(IO.Path.Combine(Served, Name)))
+        Dim TS3 As String = IO.Directory.GetFiles(Settings.TS3SaveArea).Single()
+        Dim Name As String = IO.Path.GetFileNameWithoutExtension(TS3) & Extension
+        Assert.Equal(IO.File.ReadAllBytes(TS3), IO.File.ReadAllBytes(IO.Path.Combine(Served, Name)))
         Assert.Equal({"http://shots.example/mhf/" & Name, "old0", "old1", "old2", "old3", "old4", "old5", "old6", "old7", "old8"}, UploadHistoryList)
     End Sub
 End Class

@@ -11,13 +11,15 @@ Public Class TrayMenuTests
                                    Dialog.cb_ServerName.Text = "2鯖"
                                    Dialog.TB_UserName.Text = "hunter"
                                    Dialog.TB_Ryoudan.Text = ""
-                                   Dialog.TB_PictureBox.Text = IO.Path.Combine(Folder, "Pictures")
+                                   Dialog.TB_PictureBox.Text = ""
                                    Dialog.TB_TS3Box.Text = IO.Path.Combine(Folder, "Stamps")
                                    Dialog.CK_StartupShortcut.Checked = False
                                    Dialog.CK_IsFTP.Checked = True
                                    Dialog.CK_JoyStickMode.Checked = False
                                    Dialog.Button1.PerformClick()
                                End Sub)
+            ' As when started through the file association, from another folder.
+            Environment.CurrentDirectory = Folder
             Tray.CM_Setup.PerformClick()
 
             Assert.Equal("2鯖", Settings.ServerName)
@@ -26,17 +28,18 @@ Public Class TrayMenuTests
             Assert.True(Settings.IsFTP)
             Assert.False(Settings.IsJoystick)
             Assert.True(Settings.InitializedFlag)
-            Assert.True(IO.Directory.Exists(IO.Path.Combine(Folder, "Pictures")))
             Assert.True(IO.Directory.Exists(IO.Path.Combine(Folder, "Stamps")))
 
             Dim Desktop As String = Environment.GetFolderPath(Environment.SpecialFolder.Desktop)
-            Assert.Contains("Description=MHFTS3", IO.File.ReadAllText(IO.Path.Combine(Desktop, "MHFTS3.lnk")))
+            Dim Shortcut As String() = IO.File.ReadAllLines(IO.Path.Combine(Desktop, "MHFTS3.lnk"))
+            Assert.Equal("Description=MHFTS3", Shortcut(1))
+            Assert.True(IO.File.Exists(Shortcut(0).Substring("TargetPath=".Length)))
             Assert.Contains("TargetPath=" & IO.Path.Combine(Folder, "Stamps"), IO.File.ReadAllText(IO.Path.Combine(Desktop, "MHFTS3_TS3.lnk")))
             Assert.False(IO.File.Exists(Startup))
 
             Dim ProgKey As String = Application.ProductName
             Assert.Equal(ProgKey, Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(".ts3").GetValue(""))
-            Assert.EndsWith(""" %1", Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(ProgKey & "\shell\open\command").GetValue(""))
+            Assert.EndsWith(""" ""%1""", Microsoft.Win32.Registry.ClassesRoot.OpenSubKey(ProgKey & "\shell\open\command").GetValue(""))
 
             Assert.True(Tray.CM_UploadHistory.Available)
             Assert.False(Field(Tray, "IsJoyStick"))

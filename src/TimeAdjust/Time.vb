@@ -32,12 +32,11 @@ Namespace TimeAdjust
 
         Public Function GetWebTime() As String
             Dim Ret As String = Nothing
+            ' このオブジェクトでタイムサーバーに接続します.
+            Dim udpClient As New System.Net.Sockets.UdpClient
             ' Only SocketException is caught here, so the exception thrown for a short reply
-            ' reaches the caller.
+            ' reaches the caller. The socket is closed either way.
             Try
-                ' このオブジェクトでタイムサーバーに接続します.
-                Dim udpClient As New System.Net.Sockets.UdpClient
-
                 ' 接続先として時刻サーバーを指定します.
                 Dim hostEntry As System.Net.IPHostEntry = System.Net.Dns.GetHostEntry(My.Settings.TimeServer)
 
@@ -70,6 +69,8 @@ Namespace TimeAdjust
                 ' 33-40バイト目: 受信タイムスタンプ (64bit形式)
                 ' 41-48バイト目: 送信タイムスタンプ (64bit形式)
 
+                ' A reply that does not come within 5 seconds ends in a SocketException.
+                udpClient.Client.ReceiveTimeout = 5000
                 Bdata = udpClient.Receive(ipEndPoint)
 
                 ' The decoders read up to index 47, so a shorter reply would index past the array.
@@ -108,6 +109,8 @@ Namespace TimeAdjust
                 Ret = Ret + "ファイアーウォールの設定などを確認してください。" + vbCrLf
                 Ret = Ret + "ポートの解放はUDP(123)です。" + vbCrLf
                 Return Ret
+            Finally
+                udpClient.Close()
             End Try
         End Function
 
