@@ -124,9 +124,9 @@ Class JoyStick
 
         ' 最初に見つかった有効なジョイスティックを使用する。 
         Dim id As Long
-        ' The first device that answers 0 becomes JoyID.
         ji.dwSize = Len(ji)
         ji.dwFlags = JOY_RETURNBUTTONS
+        ' The first device that answers 0 becomes JoyID.
         For id = 0 To ndevs - 1
             If (joyGetPosEx(id, ji) = 0) Then
                 ' 見つかった
