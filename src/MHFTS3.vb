@@ -135,14 +135,14 @@ Public Class MHFTS3
 
                 '未確認データの場合はヘッダー付与
                 If dr("CK_Enable") = True Then
-                    loopBmp = Program.ImageAddHeadder(loopBmp, headerText)
+                    loopBmp = Program.ImageAddHeader(loopBmp, headerText)
                 End If
 
 
                 '画像インデックス順に名前を付与
                 _EncryptData += "画像" & c.ToString & "所要時間:" & dr("Time").ToString() + vbNewLine
 
-                loopBmp = Program.ImageAddEllipsedTime(loopBmp, dr("Time").ToString(), TB_GetDate.Text)
+                loopBmp = Program.ImageAddElapsedTime(loopBmp, dr("Time").ToString(), TB_GetDate.Text)
 
                 c += 1
                 g.DrawImage(loopBmp, 0, totalHeight)

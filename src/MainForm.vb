@@ -90,7 +90,7 @@ Public Enum PlaySoundFlags As Integer
             '登録したホットキーが入力された場合
             Case WM_HOTKEY
                 ' WParam carries the id given to RegisterHotKey, so these cases must match the ids
-                ' used in Form1_Load.
+                ' used in MainForm_Load.
                 Select Case m.WParam.ToInt32()
                     Case WM_MyHotkeyId_S
                         Call Hotkey_S()
@@ -200,7 +200,7 @@ Public Enum PlaySoundFlags As Integer
     ''' </summary>
     Public Sub Hotkey_S()
         'ストップウォッチを開始
-        Dim shudingSound As System.IO.Stream = My.Resources.shutter '再生するサウンドデータを取得
+        Dim shutterSound As System.IO.Stream = My.Resources.shutter '再生するサウンドデータを取得
 
         '撮影モードに入っていない時
         If IsCreateStopwatchWindow = False Then
@@ -219,10 +219,10 @@ Public Enum PlaySoundFlags As Integer
             Form_StopWatch = New StopWatchWindow
             ' Topmost and shown without activation, so the game window keeps focus and stays the
             ' foreground window for the next capture.
-            Dim SWP_W As Integer = SetWindowPos(Form_StopWatch.Handle, HWND_TOPMOST, 0, 0, 0, 0, SWP_SHOWWINDOW Or SWP_NOACTIVATE Or SWP_NOMOVE Or SWP_NOSIZE Or SWP_NOSENDCHANGING)
+            SetWindowPos(Form_StopWatch.Handle, HWND_TOPMOST, 0, 0, 0, 0, SWP_SHOWWINDOW Or SWP_NOACTIVATE Or SWP_NOMOVE Or SWP_NOSIZE Or SWP_NOSENDCHANGING)
             Form_StopWatch.Show() 'ストップウォッチを前面表示
             ' WaitToComplete blocks this thread until the shutter sound ends.
-            My.Computer.Audio.Play(shudingSound, AudioPlayMode.WaitToComplete) 'シャッター音を再生
+            My.Computer.Audio.Play(shutterSound, AudioPlayMode.WaitToComplete) 'シャッター音を再生
 
         Else
             'ストップウォッチを止める
@@ -239,9 +239,9 @@ Public Enum PlaySoundFlags As Integer
             NewRow("CK_Enable") = False
             'データテーブルに行を追加
             DT.Rows.Add(NewRow)
-            Dim SWP_W As Integer = SetWindowPos(Form_StopWatch.Handle, HWND_TOPMOST, 0, 0, 0, 0, SWP_SHOWWINDOW Or SWP_NOACTIVATE Or SWP_NOMOVE Or SWP_NOSIZE Or SWP_NOSENDCHANGING)
+            SetWindowPos(Form_StopWatch.Handle, HWND_TOPMOST, 0, 0, 0, 0, SWP_SHOWWINDOW Or SWP_NOACTIVATE Or SWP_NOMOVE Or SWP_NOSIZE Or SWP_NOSENDCHANGING)
             Form_StopWatch.Show() 'ストップウォッチを再表示
-            My.Computer.Audio.Play(shudingSound, AudioPlayMode.WaitToComplete) 'シャッター音を再生
+            My.Computer.Audio.Play(shutterSound, AudioPlayMode.WaitToComplete) 'シャッター音を再生
         End If
     End Sub
 
@@ -263,12 +263,12 @@ Public Enum PlaySoundFlags As Integer
             NewRow("CK_Enable") = False
             'データテーブルに行を追加
             DT.Rows.Add(NewRow)
-            Dim SWP_W As Integer = SetWindowPos(Form_StopWatch.Handle, HWND_TOPMOST, 0, 0, 0, 0, SWP_SHOWWINDOW Or SWP_NOACTIVATE Or SWP_NOMOVE Or SWP_NOSIZE Or SWP_NOSENDCHANGING)
+            SetWindowPos(Form_StopWatch.Handle, HWND_TOPMOST, 0, 0, 0, 0, SWP_SHOWWINDOW Or SWP_NOACTIVATE Or SWP_NOMOVE Or SWP_NOSIZE Or SWP_NOSENDCHANGING)
             Form_StopWatch.Show() 'ストップウォッチを再表示
-            Dim shudingSound As System.IO.Stream = My.Resources.shutter '再生するサウンドデータを取得
-            My.Computer.Audio.Play(shudingSound, AudioPlayMode.WaitToComplete) 'シャッター音を再生
+            Dim shutterSound As System.IO.Stream = My.Resources.shutter '再生するサウンドデータを取得
+            My.Computer.Audio.Play(shutterSound, AudioPlayMode.WaitToComplete) 'シャッター音を再生
         Else
-            Call ErrorBaloon()
+            Call ErrorBalloon()
         End If
     End Sub
     ''' <summary>
@@ -291,11 +291,11 @@ Public Enum PlaySoundFlags As Integer
                 TS3Form.ShowDialog(Me)
             End If
         Else
-            Call ErrorBaloon()
+            Call ErrorBalloon()
         End If
 
     End Sub
-    Private Sub ErrorBaloon()
+    Private Sub ErrorBalloon()
         Dim Message As String = Nothing
         If IsJoyStick = True Then
             Message = "撮影モードはCtrl+Shift+[S]キー" & vbCrLf & "または、SELECTボタン+STARTボタンです。"
@@ -339,9 +339,9 @@ Public Enum PlaySoundFlags As Integer
 
         Me.NotifyIcon1.Visible = False
         'アンロード
-        Dim WMACK_W As Integer = UnregisterHotKey(Me.Handle.ToInt32(), WM_MyHotkeyId_S)
-        Dim WMACK_E As Integer = UnregisterHotKey(Me.Handle.ToInt32(), WM_MyHotKeyId_E)
-        Dim WMACK_A As Integer = UnregisterHotKey(Me.Handle.ToInt32(), WM_MyHotKeyId_A)
+        UnregisterHotKey(Me.Handle.ToInt32(), WM_MyHotkeyId_S)
+        UnregisterHotKey(Me.Handle.ToInt32(), WM_MyHotKeyId_E)
+        UnregisterHotKey(Me.Handle.ToInt32(), WM_MyHotKeyId_A)
         Application.Exit()
     End Sub
 #End Region
@@ -429,8 +429,8 @@ Public Enum PlaySoundFlags As Integer
     ''' </summary>
     Private Sub AutoSave()
         '取得時刻START
-        Dim GAT As New TimeAdjust.Time
-        Dim TempDateTime As String = GAT.GetWebTime
+        Dim TimeClient As New TimeAdjust.Time
+        Dim TempDateTime As String = TimeClient.GetWebTime
 
         'ヘッダー(テキスト)作成部分
         Dim Message As String = Nothing
@@ -470,46 +470,46 @@ Public Enum PlaySoundFlags As Integer
         For Each Data As DataRow In DT.Rows
             If Data("CK_Save") = True Then
                 'チェックが入っていれば
-                Dim StrImage As Bitmap = CType(Data.Item("Image"), Image) 'データから画像を取り出す
+                Dim ShotImage As Bitmap = CType(Data.Item("Image"), Image) 'データから画像を取り出す
                 ' Only rows with CK_Enable get the header. In Hotkey_S and Hotkey_A, only the
                 ' first shot has it set.
-                If Data("CK_Enable") = True Then StrImage = ImageAddHeadder(StrImage, Header) 'カスタムヘッダーを付与
+                If Data("CK_Enable") = True Then ShotImage = ImageAddHeader(ShotImage, Header) 'カスタムヘッダーを付与
                 Message &= "画像" & Num.ToString & "所要時間:" & Data("Time").ToString & vbCrLf '所要時間を表示
 
                 '0.6.1時刻調整
-                StrImage = ImageAddEllipsedTime(StrImage, Data("Time").ToString, TempDateTime) '0秒の場合取得タイムを表示する
+                ShotImage = ImageAddElapsedTime(ShotImage, Data("Time").ToString, TempDateTime) '0秒の場合取得タイムを表示する
 
                 Num += 1
-                g.DrawImage(StrImage, 0, Offset) 'キャンバスに書き出し
+                g.DrawImage(ShotImage, 0, Offset) 'キャンバスに書き出し
                 ' A 1-pixel gap is left between shots.
-                Offset += StrImage.Height + 1 '次の書き出す場所を設定
+                Offset += ShotImage.Height + 1 '次の書き出す場所を設定
             End If
         Next
 
         '設定サイズと画像の大きさのバランスを見て、倍率をどうするか決める
         Dim IntPictureSize As Integer = My.Settings.PictureSize  '出力画像の幅
 
-        Dim RerateSize As Single
-        Dim IsRerateSize As Boolean = False
+        Dim ResizeRatio As Single
+        Dim IsResize As Boolean = False
         '設定サイズより大きい場合は縮小する
         If IntPictureSize < bmp.Width Then
             ' Scale factor for shrinking to the set width. For example, PictureSize 800 and a
             ' canvas 1024 wide give 0.78125, so a height of 2304 becomes 1800.
-            RerateSize = IntPictureSize / bmp.Width
-            IsRerateSize = True
+            ResizeRatio = IntPictureSize / bmp.Width
+            IsResize = True
         Else
             ' When no shrinking is needed, the unscaled canvas is saved and resultImg stays blank.
-            RerateSize = 1
+            ResizeRatio = 1
             IntPictureSize = Width
-            IsRerateSize = False
+            IsResize = False
         End If
         'リサイズ後縦幅
-        Dim NewSizeHeight As Integer = CType(RerateSize * bmp.Height, Integer)
+        Dim NewSizeHeight As Integer = CType(ResizeRatio * bmp.Height, Integer)
         'リサイズ後のサイズを定義する
         Dim resultImg As Bitmap = New Bitmap(IntPictureSize, NewSizeHeight)
         Dim result As Graphics = Graphics.FromImage(resultImg)
         '--------- 画像縮小処理 --------
-        If IsRerateSize = True Then
+        If IsResize = True Then
             result.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
             result.DrawImage(bmp, 0, 0, IntPictureSize, NewSizeHeight)
         End If
@@ -525,7 +525,7 @@ Public Enum PlaySoundFlags As Integer
         Dim TextStream As IO.Stream = GetMessageStream(Message)
         'キー部分をバイナリ化して読み込み
         Dim KeyStream As IO.Stream = GetKeyStream(System.IO.Path.GetFileNameWithoutExtension(Filename))
-        If IsRerateSize = True Then
+        If IsResize = True Then
             PictureKey.CryptUtility.HideMessageInBitmap(TextStream, resultImg, KeyStream, False)
             ' The .ts3 file is written in PNG format under its own extension.
             resultImg.Save(TS3Path & Filename, ImageFormat.Png)
@@ -556,7 +556,7 @@ Public Enum PlaySoundFlags As Integer
     End Sub
 #End Region
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub MainForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         'ユーザー設定ファイルで目標タイムが設定されている場合設定する
         If My.Settings.IsTargetTime = True Then
             Dim Minutes As Integer = CInt(Math.Floor(My.Settings.TargetTime / 60))
@@ -574,10 +574,10 @@ Public Enum PlaySoundFlags As Integer
 
 
         'ホットキー登録
-        Dim WMACK_S As Integer = RegisterHotKey(Me.Handle.ToInt32(), WM_MyHotkeyId_S, MyHotkeyModifier1, MyHotkeyVirtualKey1)
-        Dim WMACK_E As Integer = RegisterHotKey(Me.Handle.ToInt32(), WM_MyHotKeyId_E, MyHotkeyModifier2, MyHotkeyVirtualKey2)
-        Dim WMACK_A As Integer = RegisterHotKey(Me.Handle.ToInt32(), WM_MyHotKeyId_A, MyHotkeyModifier3, MyHotkeyVirtualKey3)
-        Dim WMACK_C As Integer = RegisterHotKey(Me.Handle.ToInt32(), WM_MyHotKeyId_Q, MyHotkeyModifier4, MyHotkeyVirtualKey4)
+        RegisterHotKey(Me.Handle.ToInt32(), WM_MyHotkeyId_S, MyHotkeyModifier1, MyHotkeyVirtualKey1)
+        RegisterHotKey(Me.Handle.ToInt32(), WM_MyHotKeyId_E, MyHotkeyModifier2, MyHotkeyVirtualKey2)
+        RegisterHotKey(Me.Handle.ToInt32(), WM_MyHotKeyId_A, MyHotkeyModifier3, MyHotkeyVirtualKey3)
+        RegisterHotKey(Me.Handle.ToInt32(), WM_MyHotKeyId_Q, MyHotkeyModifier4, MyHotkeyVirtualKey4)
 
         'ジョイスティックがPCに接続されていた場合組み込む
         JoystickDevice = New JoyStick
@@ -597,22 +597,22 @@ Public Enum PlaySoundFlags As Integer
         End If
 
 
-        Dim str, str2 As String
+        Dim ImageFolder, TS3Folder As String
         '画像出力先が指定されていない場合起動中のフォルダを指定。サブフォルダは作成する
-        str = System.IO.Directory.GetCurrentDirectory() & System.IO.Path.DirectorySeparatorChar & "MHFTS3_Image"
-        str2 = System.IO.Directory.GetCurrentDirectory() & System.IO.Path.DirectorySeparatorChar & "MHFTS3_TS3"
+        ImageFolder = System.IO.Directory.GetCurrentDirectory() & System.IO.Path.DirectorySeparatorChar & "MHFTS3_Image"
+        TS3Folder = System.IO.Directory.GetCurrentDirectory() & System.IO.Path.DirectorySeparatorChar & "MHFTS3_TS3"
 
         ' "Nothing" is the settings value meaning no folder is chosen. The folder is then stored,
         ' and created when it does not exist yet.
         If My.Settings.ImageSaveArea = "Nothing" Then
-            System.IO.Directory.CreateDirectory(str)
-            My.Settings.ImageSaveArea = str
+            System.IO.Directory.CreateDirectory(ImageFolder)
+            My.Settings.ImageSaveArea = ImageFolder
             My.Settings.Save()
         End If
 
         If My.Settings.TS3SaveArea = "Nothing" Then
-            System.IO.Directory.CreateDirectory(str2)
-            My.Settings.TS3SaveArea = str2
+            System.IO.Directory.CreateDirectory(TS3Folder)
+            My.Settings.TS3SaveArea = TS3Folder
             My.Settings.Save()
         End If
         UploadHistoryList(0) = My.Settings.UploadHistory0
@@ -637,8 +637,8 @@ Public Enum PlaySoundFlags As Integer
         Me.Visible = False
         '初回起動時は設定画面を表示する
         If My.Settings.InitializedFlag = False Then
-            Dim setu As New Setup
-            setu.ShowDialog(Me)
+            Dim SetupForm As New Setup
+            SetupForm.ShowDialog(Me)
         End If
     End Sub
 

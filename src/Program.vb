@@ -40,7 +40,7 @@ Module Program
     ''' <summary>
     ''' Writes the header text over the top of the shot. The result keeps the shot's size.
     ''' </summary>
-    Public Function ImageAddHeadder(ByVal Picture As Bitmap, ByVal HeaderText As String) As Bitmap
+    Public Function ImageAddHeader(ByVal Picture As Bitmap, ByVal HeaderText As String) As Bitmap
         Dim Result As New Bitmap(Picture.Width, Picture.Height, Imaging.PixelFormat.Format32bppArgb)
         Using g As Graphics = Graphics.FromImage(Result), HeaderFont As New Font(FontFamily.GenericSansSerif, 9)
             g.DrawImage(Picture, 0, 0, Picture.Width, Picture.Height)
@@ -57,7 +57,7 @@ Module Program
     ''' Writes the shot's elapsed time ("mm:ss") in its bottom right corner. The starting shot,
     ''' whose time is "00:00", gets the time of taking instead. The result keeps the shot's size.
     ''' </summary>
-    Public Function ImageAddEllipsedTime(ByVal Picture As Bitmap, ByVal Time As String, ByVal TakenAt As String) As Bitmap
+    Public Function ImageAddElapsedTime(ByVal Picture As Bitmap, ByVal Time As String, ByVal TakenAt As String) As Bitmap
         Dim Text As String = IIf(Time = "00:00", TakenAt, Time)
         Dim Result As New Bitmap(Picture.Width, Picture.Height, Imaging.PixelFormat.Format32bppArgb)
         Using g As Graphics = Graphics.FromImage(Result), TimeFont As New Font(FontFamily.GenericSansSerif, 12, FontStyle.Bold)
