@@ -149,15 +149,15 @@ Public Class MHFTS3
                 totalHeight += loopBmp.Height + 1
             End If
         Next
-        Dim SResize As Integer '保存幅サイズ
+        Dim SaveWidth As Integer '保存幅サイズ
         If RB_Small.Checked = True Then
-            SResize = 192
+            SaveWidth = 192
         ElseIf RB_Midium.Checked = True Then
-            SResize = 256
+            SaveWidth = 256
         ElseIf RB_Big.Checked = True Then
-            SResize = 512
+            SaveWidth = 512
         Else
-            SResize = 9999
+            SaveWidth = 9999
         End If
 
         '変換処理
@@ -166,44 +166,44 @@ Public Class MHFTS3
         ' Resizing only ever shrinks. For example, a 640-wide stack with 256 selected gives Ratio
         ' 0.4, and a 1000-high stack becomes 400. The 9999 choice scales only stacks wider than
         ' 9999.
-        If SResize < totalSize.Width Then
-            Ratio = SResize / totalSize.Width
+        If SaveWidth < totalSize.Width Then
+            Ratio = SaveWidth / totalSize.Width
             doResize = True
         Else
             Ratio = 1.0
-            SResize = totalSize.Width
+            SaveWidth = totalSize.Width
             doResize = False
         End If
 
-        Dim SHeight As Integer = CType(CType(Ratio * SaveBitmap.Height, Single), Integer)
-        Dim ResizeBitmap As New Bitmap(SResize, SHeight)
+        Dim SaveHeight As Integer = CType(Ratio * SaveBitmap.Height, Integer)
+        Dim ResizeBitmap As New Bitmap(SaveWidth, SaveHeight)
         Dim g2 As Graphics = Graphics.FromImage(ResizeBitmap)
 
         ' When not resizing, ResizeBitmap stays blank and SaveBitmap is what gets written.
         If doResize Then
             g2.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
-            g2.DrawImage(SaveBitmap, 0, 0, SResize, SHeight)
+            g2.DrawImage(SaveBitmap, 0, 0, SaveWidth, SaveHeight)
         End If
 
-        Dim timeStr As DateTime = DateTime.Now
+        Dim SaveTime As DateTime = DateTime.Now
         Dim FileName As String = "MHFTS3"
         Dim TS3SaveArea As String = My.Settings.TS3SaveArea & System.IO.Path.DirectorySeparatorChar
         Dim PNGSaveArea As String = My.Settings.ImageSaveArea & System.IO.Path.DirectorySeparatorChar
-        FileName += Format(timeStr, "yyyyMMddHHmmss") & ".ts3"
+        FileName += Format(SaveTime, "yyyyMMddHHmmss") & ".ts3"
 
         '暗号化
-        Dim MSS As System.IO.Stream = Program.GetMessageStream(_EncryptData)
+        Dim MessageStream As System.IO.Stream = Program.GetMessageStream(_EncryptData)
         ' The key comes from the name without extension, so it depends on the timestamp in the
         ' file name.
-        Dim KSS As System.IO.Stream = Program.GetKeyStream(System.IO.Path.GetFileNameWithoutExtension(FileName))
+        Dim KeyStream As System.IO.Stream = Program.GetKeyStream(System.IO.Path.GetFileNameWithoutExtension(FileName))
 
         If doResize Then
-            PictureKey.CryptUtility.HideMessageInBitmap(MSS, ResizeBitmap, KSS, False)
+            PictureKey.CryptUtility.HideMessageInBitmap(MessageStream, ResizeBitmap, KeyStream, False)
 
             'ファイル書き込み
             ResizeBitmap.Save(TS3SaveArea & FileName, System.Drawing.Imaging.ImageFormat.Png)
         Else
-            PictureKey.CryptUtility.HideMessageInBitmap(MSS, SaveBitmap, KSS, True)
+            PictureKey.CryptUtility.HideMessageInBitmap(MessageStream, SaveBitmap, KeyStream, True)
 
             'ファイル書き込み
             SaveBitmap.Save(TS3SaveArea & FileName, System.Drawing.Imaging.ImageFormat.Png)
