@@ -48,8 +48,8 @@ Public Class DG_Viewer
             ' The embedded text is read as UTF-16 (Encoding.Unicode), so it must be written the
             ' same way.
             Dim sr As New System.IO.StreamReader(DestinationStream, System.Text.Encoding.Unicode)
-            Dim Hasami As String = sr.ReadToEnd
-            TextBox1.Text = Hasami
+            Dim HiddenText As String = sr.ReadToEnd
+            TextBox1.Text = HiddenText
         Catch ex As Exception
             TextBox1.Text = "画像ファイルが改ざんされている模様です。" + vbCrLf + "埋め込み情報を再現できません。"
         End Try

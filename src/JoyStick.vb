@@ -93,7 +93,7 @@ Class JoyStick
     End Property
 
 
-    ' コンストラクタｂ
+    ' コンストラクタ
     Public Sub New()
         ' The timer field is created before this body runs, so the handler can be attached here.
         AddHandler timer.Tick, AddressOf MyTick    'タイマーイベントでサブルーチンを起動する

@@ -65,7 +65,7 @@ Public Class Setup
             TB_FTPRootPath.Enabled = True
 
             ' FTP auto-upload is enabled only when FTP is on and auto-save is chosen. The same
-            ' rule is repeated in CB_IsFTP_CheckedChanged and RB_AutoSave_CheckedChanged, so all
+            ' rule is repeated in CK_IsFTP_CheckedChanged and RB_AutoSave_CheckedChanged, so all
             ' three must change together.
             If RB_AutoSave.Checked Then
                 CK_FTPAutoUpload.Enabled = True
@@ -288,7 +288,7 @@ Public Class Setup
     End Sub
 
     'FTP機能を実行するか
-    Private Sub CB_IsFTP_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CK_IsFTP.CheckedChanged
+    Private Sub CK_IsFTP_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CK_IsFTP.CheckedChanged
 
 
         If CK_IsFTP.Checked Then

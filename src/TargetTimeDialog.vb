@@ -16,12 +16,12 @@ Public Class TargetTimeDialog
         Me.Close()
     End Sub
 
-    Private Sub Dialog1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub TargetTimeDialog_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         DateTimePicker1.Format = DateTimePickerFormat.Custom
         DateTimePicker1.CustomFormat = "mm分ss秒"
         ' Seconds are added to midnight so the picker shows them as mm:ss, and 754 shows as
         ' 12分34秒. Values of 3600 or more spill into hours, which the format hides.
-        DateTimePicker1.Value = DateAdd(DateInterval.Second, My.Settings.TargetTime, DateSerial(("2000"), ("1"), ("1")))
+        DateTimePicker1.Value = DateAdd(DateInterval.Second, My.Settings.TargetTime, DateSerial(2000, 1, 1))
         CK_TargetTime.Checked = My.Settings.IsTargetTime
         RB_CountUp.Checked = My.Settings.CountUp
         If CK_TargetTime.Checked = True Then

@@ -98,7 +98,6 @@ Namespace TimeAdjust
                 ' Only the server's transmit timestamp, shifted to local time, is returned.
                 Ret = RetCalDateTZone(GetDecimalSec(40)).ToString
 
-                udpClient.Close()
                 Return Ret
 
             Catch ex As System.Net.Sockets.SocketException
@@ -282,10 +281,10 @@ Namespace TimeAdjust
                     Ret = Ret + "←参照クロック識別子"
                 Case Else
                     If Ver = 3 Then
-                        Dim tu As String = Bdata(12).ToString + "." + Bdata(13).ToString + "." + Bdata(14).ToString + "." + Bdata(15).ToString
+                        Dim Address As String = Bdata(12).ToString + "." + Bdata(13).ToString + "." + Bdata(14).ToString + "." + Bdata(15).ToString
                         Try
-                            Dim hostEntry As System.Net.IPHostEntry = System.Net.Dns.GetHostByAddress(tu)
-                            Ret = hostEntry.HostName + " (" + tu + ") ←上位取得先"
+                            Dim hostEntry As System.Net.IPHostEntry = System.Net.Dns.GetHostByAddress(Address)
+                            Ret = hostEntry.HostName + " (" + Address + ") ←上位取得先"
                         Catch ex As Exception
                             Ret = "Unknown"
                         End Try
